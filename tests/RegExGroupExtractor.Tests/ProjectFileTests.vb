@@ -1,8 +1,11 @@
 Public Class ProjectFileTests
 
+    Private Shared Function OptionBoxes(main As frmMain) As CheckBox()
+        Return {main.chkTrim, main.chkExcludeEmptyInputLines, main.chkTrimDataFields, main.chkExcludeEmptyLines, main.chkIgnoreCase, main.chkIncludeUnnamedGroups}
+    End Function
+
     Private Shared Function Options(main As frmMain) As Boolean()
-        Return {main.chkTrim.Checked, main.chkExcludeEmptyInputLines.Checked, main.chkTrimDataFields.Checked,
-                main.chkExcludeEmptyLines.Checked, main.chkIgnoreCase.Checked, main.chkIncludeUnnamedGroups.Checked}
+        Return OptionBoxes(main).Select(Function(box) box.Checked).ToArray()
     End Function
 
     Private Shared Function BuilderSettings(main As frmMain) As Object()
@@ -65,7 +68,7 @@ Public Class ProjectFileTests
                    Dim path = TempFile(".regex")
                    IO.File.WriteAllLines(path, {"[general]", "regex=(?<a>x)", "[PreProcessing]", "TrimLines=yes"})
                    Dim main = OpenMain("x", "(?<b>y)")
-                   For Each box In {main.chkTrim, main.chkExcludeEmptyInputLines, main.chkTrimDataFields, main.chkExcludeEmptyLines, main.chkIgnoreCase, main.chkIncludeUnnamedGroups}
+                   For Each box In OptionBoxes(main)
                        box.Checked = True
                    Next
                    Answering(Sub() PressKey(main, Keys.Control Or Keys.L), ChooseFile(path))
