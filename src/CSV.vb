@@ -7,7 +7,7 @@ Public Class CSV
     ''' <returns>string</returns>
     ''' <remarks></remarks>
     Public Shared Function makeCsvLine(ByVal ParamArray fields() As Object) As String
-        Dim singleLine As String = String.Empty
+        Dim singleLine As String = Nothing
         ' This overload always uses a semicolon, while the list overload follows the current
         ' culture. For example, 1, "a;b", Nothing gives 1;"a;b";
         Dim separator As String = ";" 'I personally like semicolon better, as comma is too popular use, and a decimal separator as well, so I don use it
@@ -18,13 +18,13 @@ Public Class CSV
             Else
                 text = field.ToString
             End If
-            If singleLine = String.Empty Then
+            If singleLine Is Nothing Then
                 singleLine = delimitIfNecessary(text)
             Else
                 singleLine &= separator & delimitIfNecessary(text)
             End If
         Next
-        Return singleLine
+        Return If(singleLine, String.Empty)
     End Function
 
     ''' <summary>
@@ -34,19 +34,19 @@ Public Class CSV
     ''' <returns>string</returns>
     ''' <remarks></remarks>
     Public Shared Function makeCsvLine(ByVal fields As List(Of String)) As String
-        Dim singleLine As String = String.Empty
+        Dim singleLine As String = Nothing
         ' Follows the culture's list separator, which is a comma under en-US. The output depends
         ' on the machine's regional settings.
         Dim separator As String = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
 
         For Each field As String In fields
-            If singleLine = String.Empty Then
+            If singleLine Is Nothing Then
                 singleLine = delimitIfNecessary(field)
             Else
                 singleLine &= separator & delimitIfNecessary(field)
             End If
         Next
-        Return singleLine
+        Return If(singleLine, String.Empty)
     End Function
 
     ''' <summary>
@@ -59,8 +59,8 @@ Public Class CSV
         ' A Nothing field is written as an empty, unquoted field.
         If text Is Nothing Then text = String.Empty
         ' Quotes are doubled before wrapping, so say "hi" becomes "say ""hi""". A comma,
-        ' semicolon, period or leading/trailing space only adds the surrounding quotes, so 3.5 is
-        ' written as "3.5".
+        ' semicolon, period, line break or leading/trailing space only adds the surrounding quotes,
+        ' so 3.5 is written as "3.5".
         If text.Contains(""""c) Then
             text = text.Replace(""""c, New String(""""c, 2))
             Return betweenQuotes(text)
@@ -70,6 +70,8 @@ Public Class CSV
             Return betweenQuotes(text)
         ElseIf text.Contains(("."c)) Then
             '2011-08-21 add delimiting for decimal separators
+            Return betweenQuotes(text)
+        ElseIf text.Contains(vbCr) OrElse text.Contains(vbLf) Then
             Return betweenQuotes(text)
         End If
         If text.Trim <> text Then Return betweenQuotes(text)

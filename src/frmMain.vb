@@ -553,7 +553,7 @@ Public Class frmMain
             ' Text on the clipboard takes priority over a file drop list.
             If checkAndAskPermissionIfRequired Then
                 'first, flush all current data
-                inpSourceData.Text = Clipboard.GetText(TextDataFormat.Text)
+                inpSourceData.Text = Clipboard.GetText(TextDataFormat.UnicodeText)
             End If
 
         ElseIf Clipboard.ContainsFileDropList Then
@@ -633,10 +633,10 @@ Public Class frmMain
         Next
 
 
-        ' {0} is the first source line with quotes doubled so it is a valid VB string literal,
-        ' e.g. a "b" becomes a ""b"". {1} is the pattern, {2} the optional IgnoreCase argument and
-        ' {3} the Dim lines.
-        Dim mCode As String = String.Format(mText, inpSourceData.Lines(0).Replace("""", """"""), inpRegEx.Text, IIf(chkIgnoreCase.Checked, ", RegexOptions.IgnoreCase", ""), mVariables.ToString)
+        ' {0} is the first source line (empty when the source box is empty) and {1} the pattern,
+        ' both with quotes doubled so they are valid VB string literals, e.g. a "b" becomes
+        ' a ""b"". {2} is the optional IgnoreCase argument and {3} the Dim lines.
+        Dim mCode As String = String.Format(mText, If(inpSourceData.Lines.FirstOrDefault, String.Empty).Replace("""", """"""), inpRegEx.Text.Replace("""", """"""), IIf(chkIgnoreCase.Checked, ", RegexOptions.IgnoreCase", ""), mVariables.ToString)
 
         Try
             ' Clipboard access can throw when another process holds the clipboard, so it is

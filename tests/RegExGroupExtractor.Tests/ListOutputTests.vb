@@ -45,6 +45,13 @@ Public Class ListOutputTests
                    Assert.Equal(wholeList, Clipboard.GetText())
                    Answering(Sub() main.mnuCopyListClipboard.PerformClick(), Reply(DialogResult.Yes), Reply(DialogResult.OK))
                    Assert.Equal(csvLines(2) & Environment.NewLine, Clipboard.GetText())
+
+                   ' An empty first field keeps its separator, and a lone carriage return, which
+                   ' stays inside its line, is quoted with the field.
+                   main.inpSourceData.Text = ";a" & vbCr & "b"
+                   ProcessTests.Process(main)
+                   Answering(Sub() main.mnuCopyListClipboard.PerformClick(), Reply(DialogResult.OK))
+                   Assert.Equal(separator & """a" & vbCr & "b""" & Environment.NewLine, Clipboard.GetText())
                End Sub)
     End Sub
 
