@@ -49,7 +49,7 @@ Public Class frmMain
 
 
     ' ========================   FORM EVENTS HANDLING  =================
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         initializeGrid()
         enableOutputOptions(False)
         AddContextMenu()
@@ -270,7 +270,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub frmAdvancedExporter_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmMain_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' The layout code runs once, on the first Shown, after the form has its real client size.
         Static isFirstCall As Boolean = True
         formIsLoaded = True
@@ -373,8 +373,7 @@ Public Class frmMain
         Dim mMenuItem3 As New MenuItem("Paste")
         AddHandler mMenuItem3.Click, AddressOf menuItem3Paste_Click
         Dim mMenuItem4 As New MenuItem("Clear")
-        ' This handler clears the source box.
-        AddHandler mMenuItem4.Click, AddressOf menuItem4Paste_Click
+        AddHandler mMenuItem4.Click, AddressOf menuItem4Clear_Click
 
 
         mContextMenu.MenuItems.Add(mMenuItem1)
@@ -399,13 +398,13 @@ Public Class frmMain
         inpSourceData.Paste()
     End Sub
 
-    Private Sub menuItem4Paste_Click()
+    Private Sub menuItem4Clear_Click()
         inpSourceData.Text = String.Empty
     End Sub
 
 
     '========================   ADVANCED FILE CONVERTER (STRING BUILDER) =================
-    Private Sub cmdAdvancedConverter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStringBuilder.Click
+    Private Sub cmdStringBuilder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStringBuilder.Click
         Dim advancedConvertForm As New frmStringBuilder
         ' The builder works on the live result list. Its settings are copied back only on OK, so
         ' Cancel keeps the previous template.
@@ -691,7 +690,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExitApplication.Click
+    Private Sub mnuExitApplication_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExitApplication.Click
         Application.Exit()
     End Sub
 
