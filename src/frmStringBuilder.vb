@@ -18,14 +18,14 @@ Public Class frmStringBuilder
 
     Dim formIsLoaded As Boolean = False
 
-    Private Sub frmAdvancedExporter_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmStringBuilder_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         ' This is reached only because KeyPreview is set on the form.
         If e.KeyCode = Keys.Escape Then
             DialogResult = DialogResult.Cancel
         End If
     End Sub
 
-    Private Sub frmAdvancedExporter_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmStringBuilder_Load(sender As Object, e As EventArgs) Handles Me.Load
         inpTemplateString.Text = templateCode
         chkExcludeMissing.Checked = excludeInvalidLines
         chkNoNewLines.Checked = useSingleLineOutput
@@ -200,12 +200,12 @@ Public Class frmStringBuilder
 
     Private Sub writeFile(ByVal filename As String)
         ' An existing file is overwritten, written as UTF-8 without a byte order mark.
-        Using sr As New IO.StreamWriter(filename)
-            sr.Write(generateData)
+        Using writer As New IO.StreamWriter(filename)
+            writer.Write(generateData)
         End Using
     End Sub
 
-    Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdOk.Click
+    Private Sub cmdOk_Click(sender As Object, e As EventArgs) Handles cmdOk.Click
         ' save results
         templateCode = inpTemplateString.Text
         useSingleLineOutput = chkNoNewLines.Checked
@@ -213,7 +213,7 @@ Public Class frmStringBuilder
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub frmAdvancedExporter_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub frmStringBuilder_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         formIsLoaded = True
     End Sub
 
