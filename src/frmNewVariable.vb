@@ -4,7 +4,7 @@ Public Class frmNewVariable
     Property variableName As String
     Property regularExpression As String
 
-    Dim sb As New List(Of RegularExpressions)
+    Dim predefinedExpressions As New List(Of RegularExpressions)
 
     Private Function validInputs() As Boolean
         Dim hasError As Boolean
@@ -53,13 +53,13 @@ Public Class frmNewVariable
 
     Private Sub frmNewVariable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Also add List of Regular expressions
-        sb.Add(New RegularExpressions With {.name = "Any character(s)", .value = ".+"})
-        sb.Add(New RegularExpressions With {.name = "One or more positive numbers", .value = "[0-9]+"})
-        sb.Add(New RegularExpressions With {.name = "One or more positive numbers and letters", .value = "[0-9A-Z]+"})
-        sb.Add(New RegularExpressions With {.name = "One or more positive/negative numbers", .value = "[\-]?[0-9]+"})
-        sb.Add(New RegularExpressions With {.name = "One or more positive/negative numbers and letters", .value = "[\-]?[0-9A-Z]+"})
+        predefinedExpressions.Add(New RegularExpressions With {.name = "Any character(s)", .value = ".+"})
+        predefinedExpressions.Add(New RegularExpressions With {.name = "One or more positive numbers", .value = "[0-9]+"})
+        predefinedExpressions.Add(New RegularExpressions With {.name = "One or more positive numbers and letters", .value = "[0-9A-Z]+"})
+        predefinedExpressions.Add(New RegularExpressions With {.name = "One or more positive/negative numbers", .value = "[\-]?[0-9]+"})
+        predefinedExpressions.Add(New RegularExpressions With {.name = "One or more positive/negative numbers and letters", .value = "[\-]?[0-9A-Z]+"})
 
-        For Each rx As RegularExpressions In sb
+        For Each rx As RegularExpressions In predefinedExpressions
             cmbPredefinedValues.Items.Add(rx.name)
         Next
 
@@ -67,7 +67,7 @@ Public Class frmNewVariable
     End Sub
 
     Private Sub cmbPredefinedValues_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbPredefinedValues.SelectedIndexChanged
-        For Each rx As RegularExpressions In sb
+        For Each rx As RegularExpressions In predefinedExpressions
             ' Matched by display name, so names must stay unique; with duplicates the last one
             ' wins.
             If cmbPredefinedValues.Text = rx.name Then
