@@ -617,7 +617,7 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdGenerateCode_Click(sender As Object, e As EventArgs) Handles cmdGenerateCode.Click
-        Dim mText As String = My.Resources.mResources.templateRegEx.ToString
+        Dim mText As String = My.Resources.mResources.templateRegEx
 
 
         Dim mVariables As New StringBuilder
